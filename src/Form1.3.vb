@@ -6,8 +6,6 @@ Partial Public Class Form1
 
 #Region "メンバー変数"
 
-    Private Const KEY_VALUE As String = "<KEY_VALUE>"
-    Private Const AN_VALUE As String = "<AN_VALUE>"
 
     '処理件数最大値
     '繰り返し回数
@@ -145,7 +143,7 @@ Partial Public Class Form1
                     dtMonth = 4
                 End If
 
-                For year = dtYear To yearnum
+                For year As Integer = dtYear To yearnum
 
                     Dim startMonth As Integer
                     If (year = dtYear) Then

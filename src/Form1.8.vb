@@ -3,29 +3,29 @@ Partial Public Class Form1
 
     Private Enum KidouKaisuuType
         ''' <summary>
-        ''' Values run from 0 for Start1 to 10 for Start11.
+        ''' Values run from 0 for efwjlkwej to 10 for uefnenn.
         ''' </summary>
-        Start1 = 0
+        efwjlkwej = 0
 
-        Start2
+        gjgvrjljls
 
-        Start3
+        vwreoijwer
 
-        Start4
+        iewfwernvfknvk
 
-        Start5
+        vcnoerwvnoewrho
 
-        Start6
+        wenjfnhwoefn
 
-        Start7
+        werjlwerj
 
-        Start8
+        efwenflew
 
-        Start9
+        uierfknkn
 
-        Start10
+        fjoejwfj
 
-        Start11
+        uefnenn
     End Enum
     Private Sub DoUrl(ByVal strUrl As String)
         ' Armed before navigating, so a page that never finishes loading still reaches DoNext3
