@@ -156,7 +156,9 @@ Partial Public Class Form1
                 Select Case strItem
                     Case "＋"
                         DataSetUtil.ConsoleWriteProcessTime(list(i - 1) & "＋" & list(i + 1))
-                        list(i - 1) = list(i - 1) + list(i + 1)
+                        ' Numbers written in the formula are still text here, and + on two texts
+                        ' would join them ("1＋1" gives "11"), so both sides are taken as numbers.
+                        list(i - 1) = CDbl(list(i - 1)) + CDbl(list(i + 1))
                         list.RemoveAt(i + 1)
                         list.RemoveAt(i)
                         DataSetUtil.ConsoleWriteProcessTime("＝" & list(i - 1))

@@ -259,7 +259,7 @@ Start:
                 ' in slot 0 of the sub-list.
                 keisanList.Item(0) = GetSisuu(keisanList, decUmaSyoukin, intUmaNenrei, intUmaSyussouCount, dblUmaSyouritsu, dblUmaRentairitsu, intKisyuSyussouCount, dblKisyuSyouritsu, dblKisyuRentairitsu)
 
-                For i As Integer = endItem + 1 To startItem Step -1
+                For i As Integer = endItem To startItem + 1 Step -1
                     If (i < list.Count) Then
                         list.RemoveAt(i)
                     End If
