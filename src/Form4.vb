@@ -175,10 +175,10 @@ Public Class Form4
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         Try
             Try
-                ' In result mode the DataSource has been replaced by a DataView, so this
-                ' assignment may fail. The error is ignored so that the filter and totals below
-                ' still run.
-                DataGridView1.DataMember = ComboBox1.SelectedItem
+                ' In result mode the DataSource has been replaced by a DataView, which has no
+                ' member of that name, so SetRowFilter binds the table's view instead. Mono keeps
+                ' a failed DataMember and shows no rows after it, so none is tried there.
+                If Not ComboBox2.Visible Then DataGridView1.DataMember = ComboBox1.SelectedItem
             Catch ex As Exception
             End Try
 
