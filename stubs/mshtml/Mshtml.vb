@@ -21,6 +21,8 @@ Namespace mshtml
         Private ReadOnly documentUrl As String
 
         Public Sub New(ByVal html As String, ByVal url As String)
+            ' innerHTML keeps the page's own markup, upper-case tags included.
+            document.OptionOutputOriginalCase = True
             document.LoadHtml(html)
             documentUrl = url
         End Sub
