@@ -2,7 +2,7 @@ Partial Class Form1
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents WebBrowser1 As Stubs.WebBrowser
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
     Friend WithEvents Panel11 As System.Windows.Forms.Panel
     Friend WithEvents Button2 As System.Windows.Forms.Button

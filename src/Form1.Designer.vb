@@ -8,7 +8,7 @@ Partial Class Form1
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.WebBrowser1 = New System.Windows.Forms.WebBrowser
+        Me.WebBrowser1 = New Stubs.WebBrowser
         Me.Splitter1 = New System.Windows.Forms.Splitter
         Me.Panel11 = New System.Windows.Forms.Panel
         Me.Button8 = New System.Windows.Forms.Button
