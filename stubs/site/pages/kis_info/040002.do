@@ -1,0 +1,31 @@
+<HTML>
+<HEAD>
+<META http-equiv=Content-Type content="text/html; charset=utf-8">
+<TITLE>騎手情報 | 南関東4競馬場</TITLE>
+</HEAD>
+<BODY>
+<DIV id=tl-prof>中村　七郎</DIV>
+<TABLE class=tb01 summary=成績>
+<TR>
+<TH>　</TH>
+<TH>1着</TH>
+<TH>2着</TH>
+<TH>3着</TH>
+<TH>着外</TH>
+<TH>総数</TH>
+<TH>勝率</TH>
+<TH>連対率</TH>
+</TR>
+<TR>
+<TD>生涯</TD>
+<TD>12</TD>
+<TD>17</TD>
+<TD>0</TD>
+<TD>0</TD>
+<TD>300</TD>
+<TD>0.040</TD>
+<TD>0.097</TD>
+</TR>
+</TABLE>
+</BODY>
+</HTML>
