@@ -64,6 +64,7 @@ Public Class WalkTests
         SetPrivate(f, "userList", pages.Select(Function(p) "http://www.nankankeiba.com/" & p).ToArray())
         SetPrivate(f, "maxCount", CLng(pages.Length))
         SetPrivate(f, "NGRaceList", vbCrLf & vbCrLf)
+        SetPrivate(f, "isFirstFileRead", False)
         f.Button1.Enabled = False
         CallPrivate(f, "DoNext2")
     End Sub
@@ -101,6 +102,23 @@ Public Class WalkTests
             Assert.Equal(13, f.過去レース払戻金情報.Select("レース番号 = '199804022101'").Length)
         End Using
         Assert.True(File.Exists(Path.Combine(Dir, "PastDataList2.xml")))
+    End Sub
+
+    <Fact>
+    Public Sub PauseStopsTheWalkAndResumeFinishesIt()
+        Using answerer As New DialogAnswerer(), f As New Form1
+            BeginWalk(f, "kis_list/urawa.do", "kako/199805.do")
+            Assert.True(PumpUntil(Function() f.騎手最新情報.Rows.Count > 0, 30))
+            CallPrivate(f, "Button2_Click_1", f, EventArgs.Empty)
+            PumpUntil(Function() False, 1)
+            Dim requested As Integer = site.Requests("nankankeiba")
+            PumpUntil(Function() False, 2)
+            Assert.Equal(requested, site.Requests("nankankeiba"))
+            Assert.False(f.Button2.Enabled)
+            CallPrivate(f, "Button1_Click_1", f, EventArgs.Empty)
+            Assert.True(PumpUntil(Function() f.IsDisposed, 60))
+            Assert.True(site.Requests("nankankeiba") > requested)
+        End Using
     End Sub
 
     <Fact>
