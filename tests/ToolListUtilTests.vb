@@ -17,6 +17,7 @@ Public Class ToolListUtilTests
         Settings.ProcessEndExe = script
         ToolListUtil.WriteToolListFilePath(False)
         Assert.True(PumpUntil(Function() File.Exists(marker), 10))
+        File.Delete(script)
     End Sub
 
 End Class

@@ -12,7 +12,6 @@ Namespace mshtml
 
     Public Interface IHTMLElementCollection
         Inherits IEnumerable
-        ReadOnly Property length() As Integer
     End Interface
 
     Public Class HTMLDocument
@@ -136,12 +135,6 @@ Namespace mshtml
     Friend Class HTMLElementCollection
         Inherits List(Of IHTMLElement)
         Implements IHTMLElementCollection
-
-        Public ReadOnly Property length() As Integer Implements IHTMLElementCollection.length
-            Get
-                Return Count
-            End Get
-        End Property
 
         Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
