@@ -15,7 +15,9 @@ Public MustInherit Class ProgramTest
     Protected Shared ReadOnly Dir As String = Application.StartupPath
 
     Protected Sub New()
-        Global.KeibaYosouTool.My.MySettings.Default.Reset()
+        ' Mono resets only the values already loaded, so reading one loads them first.
+        Dim loaded As String = Settings.Code
+        Settings.Reset()
         CleanDir()
         File.WriteAllText(Path.Combine(Dir, "NGRace.txt"), "")
     End Sub
