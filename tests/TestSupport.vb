@@ -63,7 +63,7 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>Runs the message loop until the condition holds or the time is up.</summary>
-    Protected Shared Function PumpUntil(ByVal condition As Func(Of Boolean), ByVal seconds As Integer) As Boolean
+    Friend Shared Function PumpUntil(ByVal condition As Func(Of Boolean), ByVal seconds As Integer) As Boolean
         Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
         While Not condition() AndAlso DateTime.Now < limit
             Application.DoEvents()

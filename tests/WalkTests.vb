@@ -19,10 +19,7 @@ Public Class SiteFixture
                                                   End SyncLock
                                               End Sub
         server.BeginOutputReadLine()
-        Dim limit As DateTime = DateTime.Now.AddSeconds(30)
-        While Requests("site stand-in") = 0 AndAlso DateTime.Now < limit
-            Threading.Thread.Sleep(50)
-        End While
+        ProgramTest.PumpUntil(Function() Requests("site stand-in") > 0, 30)
     End Sub
 
     Public Shared Function FreePort() As Integer
