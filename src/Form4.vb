@@ -138,7 +138,6 @@ Public Class Form4
     ''' <remarks></remarks>
     Private Function RejectChanges() As Boolean
         Try
-            DataSet1 = DataGridView1.DataSource
             For Each dtb As DataTable In DataSet1.Tables
                 dtb.RejectChanges()
             Next

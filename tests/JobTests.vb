@@ -102,16 +102,22 @@ Public Class JobTests
         End Using
         Dim rows As Integer = -1
         Dim readOnlyView As Boolean = False
+        Dim closed As Boolean = False
         Using answerer As New DialogAnswerer(Sub(d)
-                                                 Dim viewer As Form4 = DirectCast(d, Form4)
+                                                 Dim viewer As Form4 = TryCast(d, Form4)
+                                                 If viewer Is Nothing Then Return
                                                  readOnlyView = Not viewer.Button1.Visible AndAlso viewer.ComboBox2.Visible AndAlso Not viewer.DataGridView1.AllowUserToAddRows
                                                  viewer.ComboBox1.SelectedItem = "レース予想購入馬券情報"
                                                  rows = viewer.DataGridView1.Rows.Count
+                                                 viewer.Button2.PerformClick()
+                                                 closed = Not viewer.Visible
                                              End Sub), f As New Form1
             CallPrivate(f, "Button8_Click", f, EventArgs.Empty)
+            Assert.Equal({"Form4:データ修正"}, answerer.Answered)
         End Using
         Assert.True(readOnlyView)
         Assert.Equal(28, rows)
+        Assert.True(closed)
     End Sub
 
 End Class
