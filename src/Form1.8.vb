@@ -40,10 +40,9 @@ Partial Public Class Form1
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
 
         Try
+            ' The page has loaded, so the fallback is stopped and Timer2 alone runs the next step.
+            ' DoUrl arms Timer1 again for the next page.
             Timer1.Stop()
-            ' Stop then Start restarts the full interval, so every DocumentCompleted (a page with
-            ' frames can raise several) pushes the next step back.
-            Timer1.Start()
             Me.Timer2.Enabled = True
         Catch ex As Exception
             DebugUtil.CatchException(ex)

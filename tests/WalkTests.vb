@@ -140,6 +140,19 @@ Public Class WalkTests
     End Sub
 
     <Fact>
+    Public Sub EachPageIsTakenOnceWhenTheReloadTimeEqualsTheReadTime()
+        Settings.DocumentReadTimer = 1000
+        Settings.DocumentReloadTimer = 1000
+        Dim result As Integer = site.Requests("result/199804012002.do")
+        Using f As New Form1
+            Walk(f, "race_info/199804012001.do", "result/199804012002.do")
+            Assert.Equal(8, f.過去レース出走表情報.Rows.Count)
+            Assert.Equal(result + 1, site.Requests("result/199804012002.do"))
+            Assert.Equal(8, f.過去レース結果情報.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MonthAndCalendarPagesListOnlyDaysFromTheNewestStoredRace()
         Dim firstDay As Integer = site.Requests("program/1998040120.do")
         Dim secondDay As Integer = site.Requests("program/1998040221.do")
