@@ -262,9 +262,10 @@ Public Class Form4
 
         Dim rowFilter As String = ""
         If ComboBox2.SelectedItem <> "" Then rowFilter = rowFilter + ComboBox2.SelectedItem
-        If ComboBox3.SelectedItem <> "" Then rowFilter = rowFilter + ComboBox3.SelectedItem
+        If ComboBox3.SelectedItem <> "" Then rowFilter = If(rowFilter = "", "年", rowFilter) + ComboBox3.SelectedItem
         ' The two selections are joined as text. For example, "2010年" and "5月" give "日付 LIKE
-        ' '%2010年5月%'", and both left blank show every row.
+        ' '%2010年5月%'", "1月" alone gives '%年1月%' so that 11月 does not match, and both left
+        ' blank show every row.
         If rowFilter <> "" Then rowFilter = "日付 LIKE '%" & rowFilter & "%'"
 
         ' SelectedItem is Nothing until ComboBox1 has been filled and selected.
