@@ -624,9 +624,9 @@ Partial Public Class Form1
             Return
         Catch ex As Exception
             DebugUtil.CatchException(ex)
-            ' After an error the process starts over. It returns at once if the run has been
-            ' paused in the meantime.
-            Me.DoNext2()
+            ' After an error the run is paused as 一時中止 pauses it, so an error that repeats
+            ' does not call DoNext2 again and again; 実行/再開 resumes it.
+            OnOff(False)
         Finally
         End Try
     End Sub
