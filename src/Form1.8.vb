@@ -117,7 +117,7 @@ Partial Public Class Form1
             Dim kakomadeDataForm As New Form4
             CType(kakomadeDataForm.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
             kakomadeDataForm.DataGridView1.DataSource = DataSet1
-            kakomadeDataForm.DataGridView1.EndEdit()
+            CType(kakomadeDataForm.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
             kakomadeDataForm.ShowDialog()
             ' Saves after the dialog closes, so edits made in the grid are written.
             WriteXmlData(True)
@@ -143,7 +143,7 @@ Partial Public Class Form1
             Dim kakomadeDataForm As New Form4
             CType(kakomadeDataForm.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
             kakomadeDataForm.DataGridView1.DataSource = DataSet2
-            kakomadeDataForm.DataGridView1.EndEdit()
+            CType(kakomadeDataForm.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
             kakomadeDataForm.ShowDialog()
         Catch ex As Exception
             DebugUtil.CatchException(ex)
