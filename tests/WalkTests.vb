@@ -66,11 +66,20 @@ Public Class WalkTests
         CallPrivate(f, "DoNext2")
     End Sub
 
+    ''' <summary>
+    ''' Waits until the walk closes the window. DoNext3's Finally arms Timer1 again after the close;
+    ''' the program ends there, but the test host goes on, so the timer is stopped.
+    ''' </summary>
+    Private Shared Function Closed(ByVal f As Form1, ByVal seconds As Integer) As Boolean
+        Closed = PumpUntil(Function() f.IsDisposed, seconds)
+        f.Timer1.Stop()
+    End Function
+
     ''' <summary>Runs the walk until it ends by closing the window; the trial's notices are closed.</summary>
     Private Shared Sub Walk(ByVal f As Form1, ByVal ParamArray pages As String())
         Using answerer As New DialogAnswerer()
             BeginWalk(f, pages)
-            Assert.True(PumpUntil(Function() f.IsDisposed, 120))
+            Assert.True(Closed(f, 120))
         End Using
     End Sub
 
@@ -84,7 +93,7 @@ Public Class WalkTests
             Assert.True(PumpUntil(Function() f.WebBrowser1.Document IsNot Nothing, 30))
             Assert.Equal("このページは表示できません", CType(f.WebBrowser1.Document.DomDocument, mshtml.HTMLDocument).title)
             WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", site.Port)
-            Assert.True(PumpUntil(Function() f.IsDisposed, 120))
+            Assert.True(Closed(f, 120))
 
             Assert.Equal(listed + 1, site.Requests("kis_list/urawa.do"))
             Assert.Equal(missing + 1, site.Requests("kako/199805.do"))
@@ -113,7 +122,7 @@ Public Class WalkTests
             Assert.Equal(requested, site.Requests("nankankeiba"))
             Assert.False(f.Button2.Enabled)
             CallPrivate(f, "Button1_Click_1", f, EventArgs.Empty)
-            Assert.True(PumpUntil(Function() f.IsDisposed, 60))
+            Assert.True(Closed(f, 60))
             Assert.True(site.Requests("nankankeiba") > requested)
         End Using
     End Sub
