@@ -369,11 +369,13 @@ Partial Public Class Form1
                                     ' Ranks are the position by index. With UmabanPickupCount 3
                                     ' and UmabanJikuCount 1, the top runner gets "1" in both
                                     ' columns, and the second and third get only the pickup ranks
-                                    ' "2" and "3". The integer count becomes the rank text through
+                                    ' "2" and "3". The runner just beyond a limit also gets its rank
+                                    ' when the previous index is within UmabanYuragiRate percent of
+                                    ' its own. The integer count becomes the rank text through
                                     ' implicit conversion.
                                     If count <= My.Settings.UmabanPickupCount Then
                                         ichicchiFudeokiChecksya = count
-                                    ElseIf count + 1 <= My.Settings.UmabanPickupCount AndAlso _
+                                    ElseIf count - 1 <= My.Settings.UmabanPickupCount AndAlso _
                                         Not Double.IsNaN(max3) AndAlso _
                                         max3 <= sisuu * (My.Settings.UmabanYuragiRate + 100) / 100 Then
                                         ichicchiFudeokiChecksya = count
@@ -381,7 +383,7 @@ Partial Public Class Form1
 
                                     If count <= My.Settings.UmabanJikuCount Then
                                         jikuFudeokiChecksya = count
-                                    ElseIf count + 1 <= My.Settings.UmabanJikuCount AndAlso _
+                                    ElseIf count - 1 <= My.Settings.UmabanJikuCount AndAlso _
                                         Not Double.IsNaN(max3) AndAlso _
                                         max3 <= sisuu * (My.Settings.UmabanYuragiRate + 100) / 100 Then
                                         jikuFudeokiChecksya = count
@@ -482,8 +484,8 @@ NEXT_UNSHOU:
 
                         Try
 
-                            ' This uses the same ranking rule as for runners, but with the Wakuban
-                            ' settings. Ranks are written into the frame rows themselves, and no
+                            ' This uses the same ranking rule as for runners, margin included, but
+                            ' with the Wakuban settings. Ranks are written into the frame rows themselves, and no
                             ' separate table is filled.
                             Using dv2 As New DataView(レース予想情報_枠番単位, "レース番号 = '" & currentRaceBango & "'", "指数 DESC", DataViewRowState.CurrentRows)
 
@@ -501,7 +503,7 @@ NEXT_UNSHOU:
 
                                     If count <= My.Settings.WakubanPickupCount Then
                                         ichicchiFudeokiChecksya = count
-                                    ElseIf count + 1 <= My.Settings.WakubanPickupCount AndAlso _
+                                    ElseIf count - 1 <= My.Settings.WakubanPickupCount AndAlso _
                                         Not Double.IsNaN(max3) AndAlso _
                                         max3 <= sisuu * (My.Settings.WakubanYuragiRate + 100) / 100 Then
                                         ichicchiFudeokiChecksya = count
@@ -509,7 +511,7 @@ NEXT_UNSHOU:
 
                                     If count <= My.Settings.WakubanJikuCount Then
                                         jikuFudeokiChecksya = count
-                                    ElseIf count + 1 <= My.Settings.WakubanJikuCount AndAlso _
+                                    ElseIf count - 1 <= My.Settings.WakubanJikuCount AndAlso _
                                         Not Double.IsNaN(max3) AndAlso _
                                         max3 <= sisuu * (My.Settings.WakubanYuragiRate + 100) / 100 Then
                                         jikuFudeokiChecksya = count
