@@ -311,7 +311,8 @@ Start:
                 Dim item2 As String = list.Item(item).ToString
                 Select Case item2
                     Case "＋"
-                        list.Item(item - 1) = list.Item(item - 1) + list.Item(item + 1)
+                        ' Both sides are taken as numbers, as in Form1: + on two texts would join them.
+                        list.Item(item - 1) = CDbl(list.Item(item - 1)) + CDbl(list.Item(item + 1))
                         list.RemoveAt(item + 1)
                         list.RemoveAt(item)
                         Continue While
