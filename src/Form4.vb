@@ -234,11 +234,11 @@ Public Class Form4
                 ruisekiBuyCount = ruisekiBuyCount + nowBuyCount
                 ruisekiHitCount = ruisekiHitCount + nowHitCount
 
-                ' A zero total stake on the first rows throws DivideByZeroException. For example,
-                ' stakes 1000 then 2000 with payouts 0 then 4500 give 4500 / 3000 * 100 = 150 on
-                ' the second row.
-                ruisekiRate = (ruisekiVal / ruisekiKey) * 100
-                ruisekiHitRate = (ruisekiHitCount / ruisekiBuyCount) * 100
+                ' While the total stake or count is still zero (bet types not bought), the rate is
+                ' 0, as in Form1. For example, stakes 1000 then 2000 with payouts 0 then 4500 give
+                ' 4500 / 3000 * 100 = 150 on the second row.
+                ruisekiRate = If(ruisekiKey = 0, 0, (ruisekiVal / ruisekiKey) * 100)
+                ruisekiHitRate = If(ruisekiBuyCount = 0, 0, (ruisekiHitCount / ruisekiBuyCount) * 100)
 
                 ' These writes mark the rows as modified. The close button calls RejectChanges,
                 ' which discards them, so totals are rebuilt each time the filter changes.
