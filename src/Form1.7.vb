@@ -477,15 +477,17 @@ LBL01:
                                 S02 = S02.Substring(Q001 + 1).Trim()
                                 S001 = S001.Substring(Q001 + 4).Trim()
 
+                                ' The row is cut at "</TR>" before the header check, so only this
+                                ' row's text is tested, as in the result table.
+                                Q001 = S001.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
+                                S001 = S001.Substring(0, Q001).Trim()
+
                                 If S001.Contains("馬番") Then
                                     Continue While
                                 End If
                                 If S001.Contains("馬名") Then
                                     Continue While
                                 End If
-
-                                Q001 = S001.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
-                                S001 = S001.Substring(0, Q001).Trim()
 
                                 ' Cells are split on carriage returns. Element 0 is the text
                                 ' before the first cell. This is why the column indexes below
