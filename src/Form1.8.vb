@@ -119,6 +119,7 @@ Partial Public Class Form1
             kakomadeDataForm.DataGridView1.DataSource = DataSet1
             CType(kakomadeDataForm.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
             kakomadeDataForm.ShowDialog()
+            kakomadeDataForm.Dispose()
             ' Saves after the dialog closes, so edits made in the grid are written.
             WriteXmlData(True)
         Catch ex As Exception
@@ -145,6 +146,7 @@ Partial Public Class Form1
             kakomadeDataForm.DataGridView1.DataSource = DataSet2
             CType(kakomadeDataForm.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
             kakomadeDataForm.ShowDialog()
+            kakomadeDataForm.Dispose()
         Catch ex As Exception
             DebugUtil.CatchException(ex)
         End Try
