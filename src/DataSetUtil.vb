@@ -79,7 +79,7 @@ Public Class DataSetUtil
                     fs1.Seek(0, System.IO.SeekOrigin.Begin)
                     ds.RemotingFormat = System.Data.SerializationFormat.Binary
 
-                    ds = DirectCast(formatter.Deserialize(fs1), System.Data.DataSet)
+                    ds.Merge(DirectCast(formatter.Deserialize(fs1), System.Data.DataSet))
                     Exit Try
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
@@ -292,9 +292,9 @@ Public Class DataSetUtil
                         If column.ColumnName = "レース番号" _
                          OrElse column.ColumnName = "組番" Then
 
-                            str.Append("""'").Append(row(column)).Append(""",")
+                            str.Append("""'").Append(row(column).ToString.Replace("""", """""")).Append(""",")
                         Else
-                            str.Append("""").Append(row(column)).Append(""",")
+                            str.Append("""").Append(row(column).ToString.Replace("""", """""")).Append(""",")
                         End If
                     ElseIf column.ColumnName = "指数" Then
                         Dim s As String = CType(row(column), String)
