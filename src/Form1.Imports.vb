@@ -5,7 +5,7 @@ Option Explicit On
 Imports KeibaYosouTool.Util
 
 Imports Microsoft.VisualBasic.ControlChars
-Imports Microsoft.mshtml
+Imports mshtml
 
 
 Partial Public Class Form1

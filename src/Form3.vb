@@ -35,7 +35,7 @@ Public Class Form3
     ''' <summary>
     ''' If a read fails, the remaining boxes stay unchecked.
     ''' </summary>
-    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             CheckBox1.Checked = My.Settings.競走馬出走時情報
             CheckBox2.Checked = My.Settings.騎手最新情報
