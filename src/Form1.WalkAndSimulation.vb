@@ -175,8 +175,8 @@ Partial Public Class Form1
                     ConsoleWriteProcessTime2("レース予想情報_レース単位_計算 START " & index)
 
                     Dim currentRaceBango As String = drv(0).ToString
-                    Dim currentRaceKeibajyou As String = drv(2).ToString
-                    Dim currentRaceDistance As String = drv(3).ToString
+                    Dim currentRaceDate As String = drv(2).ToString
+                    Dim currentRaceKeibajyou As String = drv(3).ToString
                     Dim currentRaceName As String = drv(4).ToString
                     Dim raceSkip As Boolean = False
 
@@ -212,20 +212,20 @@ Partial Public Class Form1
                                     ' Integer.Parse and the other Parse calls throw on an empty or
                                     ' non-numeric cell. The Catch below rethrows, so one bad entry
                                     ' row stops the whole calculation.
-                                    Dim currentWakuban As Integer = Integer.Parse(drv2(2))
+                                    Dim currentNenrei As Integer = Integer.Parse(drv2(2))
                                     Dim currentGender As String = drv2(3).ToString
-                                    Dim currentFutan As Decimal = Decimal.Parse(drv2(4))
-                                    Dim currentLastRank As Integer = Integer.Parse(drv2(5))
-                                    Dim currentMae1Time As Double = Double.Parse(drv2(6))
-                                    Dim currentMae2Time As Double = Double.Parse(drv2(7))
+                                    Dim currentSyoukin As Decimal = Decimal.Parse(drv2(4))
+                                    Dim currentSyussouCount As Integer = Integer.Parse(drv2(5))
+                                    Dim currentSyouritsu As Double = Double.Parse(drv2(6))
+                                    Dim currentRentairitsu As Double = Double.Parse(drv2(7))
 
-                                    Dim akisanJi As Integer = 0
-                                    Dim akisanJiShouritsu As Double = 0
-                                    Dim akisanJiFukusyouritsu As Double = 0
+                                    Dim kisyuSyussouCount As Integer = 0
+                                    Dim kisyuSyouritsu As Double = 0
+                                    Dim kisyuRentairitsu As Double = 0
 
                                     Dim currentJockeyName As String = ""
-                                    Dim currentJockeyKarasu As String = ""
-                                    Dim currentTime As String = ""
+                                    Dim currentWakuban As String = ""
+                                    Dim currentUmaban As String = ""
 
                                     Try
 
@@ -235,13 +235,13 @@ Partial Public Class Form1
                                                                   "", DataViewRowState.CurrentRows)
 
                                             ' With no past entry for this horse in this race, the
-                                            ' jockey name, karasu and time stay empty, and the
-                                            ' empty time later gives an index of 0. When several
+                                            ' jockey name, 枠番 and 馬番 stay empty, and the
+                                            ' empty 馬番 later gives an index of 0. When several
                                             ' rows match, only the first is used.
                                             If dv3.Count > 0 Then
                                                 currentJockeyName = dv3(0)(2).ToString
-                                                currentJockeyKarasu = dv3(0)(3).ToString
-                                                currentTime = dv3(0)(4).ToString
+                                                currentWakuban = dv3(0)(3).ToString
+                                                currentUmaban = dv3(0)(4).ToString
 
                                                 Try
 
@@ -251,9 +251,9 @@ Partial Public Class Form1
                                                         ' 騎手最新情報.
                                                         If dv4.Count > 0 Then
                                                             Dim dr4 As DataRow = dv4(0).Row
-                                                            akisanJi = Integer.Parse(dr4(1))
-                                                            akisanJiShouritsu = Double.Parse(dr4(2))
-                                                            akisanJiFukusyouritsu = Double.Parse(dr4(3))
+                                                            kisyuSyussouCount = Integer.Parse(dr4(1))
+                                                            kisyuSyouritsu = Double.Parse(dr4(2))
+                                                            kisyuRentairitsu = Double.Parse(dr4(3))
                                                         End If
 
                                                     End Using
@@ -276,45 +276,45 @@ Partial Public Class Form1
                                     'ここでレースの出走感が発生している場合
                                     Dim currentSisuu As Double
 
-                                    ' Runners whose time is not numeric still get a detail row,
+                                    ' Runners whose 馬番 is not numeric still get a detail row,
                                     ' with index 0 and empty rank columns. The ranking step below
                                     ' skips them by the same IsNumeric test.
-                                    If Not IsNumeric(currentTime) Then
+                                    If Not IsNumeric(currentUmaban) Then
                                         'ここで気まぐれで回収率を小さくしたい場合は 0 じゃないものをいれる
                                         currentSisuu = 0
                                     Else
                                         '算式を出してしまう
-                                        currentSisuu = Me.GetSisuu(currentFutan, _
-                                                                   currentWakuban, _
-                                                                   currentLastRank, _
-                                                                   currentMae1Time, _
-                                                                   currentMae2Time, _
-                                                                   akisanJi, _
-                                                                   akisanJiShouritsu, _
-                                                                   akisanJiFukusyouritsu)
+                                        currentSisuu = Me.GetSisuu(currentSyoukin, _
+                                                                   currentNenrei, _
+                                                                   currentSyussouCount, _
+                                                                   currentSyouritsu, _
+                                                                   currentRentairitsu, _
+                                                                   kisyuSyussouCount, _
+                                                                   kisyuSyouritsu, _
+                                                                   kisyuRentairitsu)
                                     End If
 
                                     ' The positional values must follow the column order of
                                     ' レース予想情報_馬番単位詳細. The ranking step reads indexes 4, 5 and 17
                                     ' and writes 18 and 19 of these rows.
-                                    ConsoleWriteProcessTime("レース予想情報_馬番単位詳細 START " & currentRaceBango & " " & currentTime)
+                                    ConsoleWriteProcessTime("レース予想情報_馬番単位詳細 START " & currentRaceBango & " " & currentUmaban)
                                     レース予想情報_馬番単位詳細.Rows.Add(currentRaceBango, _
+                                                                         currentRaceDate, _
                                                                          currentRaceKeibajyou, _
-                                                                         currentRaceDistance, _
                                                                          currentRaceName, _
-                                                                         currentJockeyKarasu, _
-                                                                         currentTime, _
-                                                                         currentName, _
                                                                          currentWakuban, _
+                                                                         currentUmaban, _
+                                                                         currentName, _
+                                                                         currentNenrei, _
                                                                          currentGender, _
-                                                                         currentFutan, _
-                                                                         currentLastRank, _
-                                                                         currentMae1Time, _
-                                                                         currentMae2Time, _
+                                                                         currentSyoukin, _
+                                                                         currentSyussouCount, _
+                                                                         currentSyouritsu, _
+                                                                         currentRentairitsu, _
                                                                          currentJockeyName, _
-                                                                         akisanJi, _
-                                                                         akisanJiShouritsu, _
-                                                                         akisanJiFukusyouritsu, _
+                                                                         kisyuSyussouCount, _
+                                                                         kisyuSyouritsu, _
+                                                                         kisyuRentairitsu, _
                                                                          currentSisuu, _
                                                                          "", _
                                                                          "")
@@ -332,9 +332,9 @@ Partial Public Class Form1
                     Finally
                     End Try
 
-                    ' max3 holds the index of the previously ranked entry, and NaN means there is
-                    ' none yet. It is set back to NaN before the frame ranking.
-                    Dim max3 As Double = Double.NaN
+                    ' previousSisuu holds the index of the previously ranked entry, and NaN means there
+                    ' is none yet. It is set back to NaN before the frame ranking.
+                    Dim previousSisuu As Double = Double.NaN
 
                     Try
 
@@ -349,22 +349,22 @@ Partial Public Class Form1
 
                                 For Each drv2 As DataRowView In dv2
 
-                                    Dim currentName As String = drv2(4).ToString
-                                    Dim currentTime As String = drv2(5).ToString
+                                    Dim currentWakuban As String = drv2(4).ToString
+                                    Dim currentUmaban As String = drv2(5).ToString
 
                                     '指数が出走取消とか中止だったらさいしょからskip
-                                    If Not IsNumeric(currentTime) Then
+                                    If Not IsNumeric(currentUmaban) Then
                                         GoTo NEXT_UNSHOU
                                     End If
 
-                                    ' count includes only runners with a numeric time, so a
+                                    ' count includes only runners with a numeric 馬番, so a
                                     ' scratched runner does not use up a rank.
                                     count += 1
 
                                     Dim sisuu As Double = CDbl(drv2(17).ToString)
 
-                                    Dim ichicchiFudeokiChecksya As String = ""    'それ以上の指数の連中は 2 になる
-                                    Dim jikuFudeokiChecksya As String = ""    'それ以上の指数の連中は 2 になる
+                                    Dim pickupRank As String = ""    'それ以上の指数の連中は 2 になる
+                                    Dim jikuRank As String = ""    'それ以上の指数の連中は 2 になる
 
                                     ' Ranks are the position by index. With UmabanPickupCount 3
                                     ' and UmabanJikuCount 1, the top runner gets "1" in both
@@ -374,45 +374,45 @@ Partial Public Class Form1
                                     ' its own. The integer count becomes the rank text through
                                     ' implicit conversion.
                                     If count <= My.Settings.UmabanPickupCount Then
-                                        ichicchiFudeokiChecksya = count
+                                        pickupRank = count
                                     ElseIf count - 1 <= My.Settings.UmabanPickupCount AndAlso _
-                                        Not Double.IsNaN(max3) AndAlso _
-                                        max3 <= sisuu * (My.Settings.UmabanYuragiRate + 100) / 100 Then
-                                        ichicchiFudeokiChecksya = count
+                                        Not Double.IsNaN(previousSisuu) AndAlso _
+                                        previousSisuu <= sisuu * (My.Settings.UmabanYuragiRate + 100) / 100 Then
+                                        pickupRank = count
                                     End If
 
                                     If count <= My.Settings.UmabanJikuCount Then
-                                        jikuFudeokiChecksya = count
+                                        jikuRank = count
                                     ElseIf count - 1 <= My.Settings.UmabanJikuCount AndAlso _
-                                        Not Double.IsNaN(max3) AndAlso _
-                                        max3 <= sisuu * (My.Settings.UmabanYuragiRate + 100) / 100 Then
-                                        jikuFudeokiChecksya = count
+                                        Not Double.IsNaN(previousSisuu) AndAlso _
+                                        previousSisuu <= sisuu * (My.Settings.UmabanYuragiRate + 100) / 100 Then
+                                        jikuRank = count
                                     End If
 
                                     ' count only grows, so once a runner is outside both limits no
                                     ' later runner can qualify, and the loop stops. If both
                                     ' settings are 0, no runner of the race reaches the simple
                                     ' table.
-                                    If ichicchiFudeokiChecksya = "" AndAlso _
-                                        jikuFudeokiChecksya = "" Then
+                                    If pickupRank = "" AndAlso _
+                                        jikuRank = "" Then
                                         Exit For
                                     End If
 
-                                    max3 = sisuu
+                                    previousSisuu = sisuu
 
-                                    drv2.Row(18) = ichicchiFudeokiChecksya
-                                    drv2.Row(19) = jikuFudeokiChecksya
+                                    drv2.Row(18) = pickupRank
+                                    drv2.Row(19) = jikuRank
 
-                                    ConsoleWriteProcessTime("レース予想情報_馬番単位簡易 START " & currentRaceBango & " " & currentTime)
+                                    ConsoleWriteProcessTime("レース予想情報_馬番単位簡易 START " & currentRaceBango & " " & currentUmaban)
                                     レース予想情報_馬番単位簡易.Rows.Add(currentRaceBango, _
+                                                                         currentRaceDate, _
                                                                          currentRaceKeibajyou, _
-                                                                         currentRaceDistance, _
                                                                          currentRaceName, _
-                                                                         currentName, _
-                                                                         currentTime, _
+                                                                         currentWakuban, _
+                                                                         currentUmaban, _
                                                                          sisuu, _
-                                                                         ichicchiFudeokiChecksya, _
-                                                                         jikuFudeokiChecksya)
+                                                                         pickupRank, _
+                                                                         jikuRank)
                                     ConsoleWriteProcessTime("レース予想情報_馬番単位簡易 END")
 
 NEXT_UNSHOU:
@@ -459,8 +459,8 @@ NEXT_UNSHOU:
 
                                         ConsoleWriteProcessTime("レース予想情報_枠番単位 START " & currentRaceBango & " " & i)
                                         レース予想情報_枠番単位.Rows.Add(currentRaceBango, _
+                                                                         currentRaceDate, _
                                                                          currentRaceKeibajyou, _
-                                                                         currentRaceDistance, _
                                                                          currentRaceName, _
                                                                          i, _
                                                                          sisuu, _
@@ -480,7 +480,7 @@ NEXT_UNSHOU:
                         Next
 
                         'レース予想情報_枠番単位
-                        max3 = Double.NaN
+                        previousSisuu = Double.NaN
 
                         Try
 
@@ -498,34 +498,34 @@ NEXT_UNSHOU:
                                     Dim currentWaku As String = drv2(4).ToString
                                     Dim sisuu As Double = CDbl(drv2(5).ToString)
 
-                                    Dim ichicchiFudeokiChecksya As String = ""    'それ以上の指数の連中は 2 以上になる
-                                    Dim jikuFudeokiChecksya As String = ""    'それ以上の指数の連中は 2 以上になる
+                                    Dim pickupRank As String = ""    'それ以上の指数の連中は 2 以上になる
+                                    Dim jikuRank As String = ""    'それ以上の指数の連中は 2 以上になる
 
                                     If count <= My.Settings.WakubanPickupCount Then
-                                        ichicchiFudeokiChecksya = count
+                                        pickupRank = count
                                     ElseIf count - 1 <= My.Settings.WakubanPickupCount AndAlso _
-                                        Not Double.IsNaN(max3) AndAlso _
-                                        max3 <= sisuu * (My.Settings.WakubanYuragiRate + 100) / 100 Then
-                                        ichicchiFudeokiChecksya = count
+                                        Not Double.IsNaN(previousSisuu) AndAlso _
+                                        previousSisuu <= sisuu * (My.Settings.WakubanYuragiRate + 100) / 100 Then
+                                        pickupRank = count
                                     End If
 
                                     If count <= My.Settings.WakubanJikuCount Then
-                                        jikuFudeokiChecksya = count
+                                        jikuRank = count
                                     ElseIf count - 1 <= My.Settings.WakubanJikuCount AndAlso _
-                                        Not Double.IsNaN(max3) AndAlso _
-                                        max3 <= sisuu * (My.Settings.WakubanYuragiRate + 100) / 100 Then
-                                        jikuFudeokiChecksya = count
+                                        Not Double.IsNaN(previousSisuu) AndAlso _
+                                        previousSisuu <= sisuu * (My.Settings.WakubanYuragiRate + 100) / 100 Then
+                                        jikuRank = count
                                     End If
 
-                                    If ichicchiFudeokiChecksya = "" AndAlso _
-                                        jikuFudeokiChecksya = "" Then
+                                    If pickupRank = "" AndAlso _
+                                        jikuRank = "" Then
                                         Exit For
                                     End If
 
-                                    max3 = sisuu
+                                    previousSisuu = sisuu
 
-                                    drv2.Row(6) = ichicchiFudeokiChecksya
-                                    drv2.Row(7) = jikuFudeokiChecksya
+                                    drv2.Row(6) = pickupRank
+                                    drv2.Row(7) = jikuRank
 
                                 Next
 
@@ -572,62 +572,62 @@ NEXT_UNSHOU:
                                                     ' ordered types 馬単, 三連単 and 枠単.
                                                     If My.Settings.Tan Then
                                                         '単勝
-                                                        AddRowBakenKounyuuSingle(dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "単勝", True)
+                                                        AddRowBakenKounyuuSingle(dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "単勝", True)
                                                     End If
 
                                                     If My.Settings.Fuku Then
                                                         '複勝
-                                                        AddRowBakenKounyuuSingle(dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "複勝", True)
+                                                        AddRowBakenKounyuuSingle(dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "複勝", True)
                                                     End If
 
                                                     If My.Settings.BoxFuku Then
                                                         '普通馬複
-                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "普通馬複", True, False)
+                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "普通馬複", True, False)
                                                     End If
 
                                                     If My.Settings.JikuFuku Then
                                                         '普通馬複軸流し
-                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "普通馬複", True, False)
+                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "普通馬複", True, False)
                                                     End If
 
                                                     If My.Settings.BoxTan Then
                                                         '馬単（馬複で計算）
-                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "馬単", True, True)
+                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "馬単", True, True)
                                                     End If
 
                                                     If My.Settings.JikuTan Then
                                                         '馬単（馬複で計算）
-                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "馬単", True, True)
+                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "馬単", True, True)
                                                     End If
 
                                                     If My.Settings.BoxWide Then
                                                         'ワイド
-                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "ワイド", True, False)
+                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "ワイド", True, False)
                                                     End If
 
                                                     If My.Settings.JikuWide Then
                                                         'ワイド
-                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "ワイド", True, False)
+                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "ワイド", True, False)
                                                     End If
 
                                                     If My.Settings.Box3Fuku Then
                                                         '三連複
-                                                        AddRowBakenKounyuuBox3(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "三連複", True, False)
+                                                        AddRowBakenKounyuuBox3(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "三連複", True, False)
                                                     End If
 
                                                     If My.Settings.Jiku3Fuku Then
                                                         '三連複
-                                                        AddRowBakenKounyuuBox3(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "三連複", True, False)
+                                                        AddRowBakenKounyuuBox3(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "三連複", True, False)
                                                     End If
 
                                                     If My.Settings.Box3Tan Then
                                                         '三連単
-                                                        AddRowBakenKounyuuBox3(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "三連単", True, True)
+                                                        AddRowBakenKounyuuBox3(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "三連単", True, True)
                                                     End If
 
                                                     If My.Settings.Jiku3Tan Then
                                                         '三連単
-                                                        AddRowBakenKounyuuBox3(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "三連単", True, True)
+                                                        AddRowBakenKounyuuBox3(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "三連単", True, True)
                                                     End If
 
 
@@ -657,22 +657,22 @@ NEXT_UNSHOU:
 
                                                     If My.Settings.BoxWakuFuku Then
                                                         '枠複
-                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "枠複", False, False)
+                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "枠複", False, False)
                                                     End If
 
                                                     If My.Settings.JikuWakuFuku Then
                                                         '枠複軸流し
-                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "枠複", False, False)
+                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "枠複", False, False)
                                                     End If
 
                                                     If My.Settings.BoxWakuTan Then
                                                         '枠単（馬複で計算）
-                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "枠単", False, True)
+                                                        AddRowBakenKounyuuBox(dv3, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "枠単", False, True)
                                                     End If
 
                                                     If My.Settings.JikuWakuTan Then
                                                         '枠単（馬複で計算）
-                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName, "枠単", False, True)
+                                                        AddRowBakenKounyuuBox(dv4, dv3, currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName, "枠単", False, True)
                                                     End If
 
                                                 End Using
@@ -691,7 +691,7 @@ NEXT_UNSHOU:
 
                                     ' This is called once per race, after all bet rows of that
                                     ' race have been added.
-                                    AddRowBakenHaitou(currentRaceBango, currentRaceKeibajyou, currentRaceDistance, currentRaceName)
+                                    AddRowBakenHaitou(currentRaceBango, currentRaceDate, currentRaceKeibajyou, currentRaceName)
                                 End If
 
                             End Using
