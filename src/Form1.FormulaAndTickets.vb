@@ -80,7 +80,6 @@ Partial Public Class Form1
                 If close1 > -1 Then
 
                     Dim subList As New ArrayList
-                    Dim subFlg As Integer = 0
 
                     For i As Integer = open1 + 1 To close1 - 1
                         Try
@@ -188,11 +187,11 @@ Partial Public Class Form1
     Private Sub DebugSisuuList(list As ArrayList, isDo As Boolean)
         If Not list Is Nothing Then
             If isDo Then
-                Dim aaa As String = ""
+                Dim strList As String = ""
                 For Each val As String In list
-                    aaa += val + " "
+                    strList += val + " "
                 Next
-                DataSetUtil.ConsoleWriteProcessTime(aaa.Trim)
+                DataSetUtil.ConsoleWriteProcessTime(strList.Trim)
             End If
         End If
     End Sub
@@ -202,16 +201,16 @@ Partial Public Class Form1
     ''' True.
     ''' </summary>
     Private Function GetKeisansikiList() As Boolean
-        Dim strCalcJoutaiName As String = My.Settings.Keisansiki.Trim
+        Dim strKeisansiki As String = My.Settings.Keisansiki.Trim
         ' The evaluator matches only the full-width symbols, so ASCII ones are mapped to them.
         ' Either form may be used in the setting.
-        strCalcJoutaiName = strCalcJoutaiName.Replace("+", "＋")
-        strCalcJoutaiName = strCalcJoutaiName.Replace("-", "－")
-        strCalcJoutaiName = strCalcJoutaiName.Replace("*", "×")
-        strCalcJoutaiName = strCalcJoutaiName.Replace("/", "÷")
+        strKeisansiki = strKeisansiki.Replace("+", "＋")
+        strKeisansiki = strKeisansiki.Replace("-", "－")
+        strKeisansiki = strKeisansiki.Replace("*", "×")
+        strKeisansiki = strKeisansiki.Replace("/", "÷")
 
-        strCalcJoutaiName = strCalcJoutaiName.Replace("(", "（")
-        strCalcJoutaiName = strCalcJoutaiName.Replace(")", "）")
+        strKeisansiki = strKeisansiki.Replace("(", "（")
+        strKeisansiki = strKeisansiki.Replace(")", "）")
 
         Dim close1 As Integer = -1
 
@@ -219,37 +218,37 @@ Partial Public Class Form1
         ' ×, （, 勝率, ＋, 1, ）.
         While True
             close1 = -1
-            Dim plus As Integer = strCalcJoutaiName.IndexOf("＋")
+            Dim plus As Integer = strKeisansiki.IndexOf("＋")
             If plus > -1 Then
                 If close1 = -1 OrElse close1 > plus Then
                     close1 = plus
                 End If
             End If
-            Dim minus As Integer = strCalcJoutaiName.IndexOf("－")
+            Dim minus As Integer = strKeisansiki.IndexOf("－")
             If minus > -1 Then
                 If close1 = -1 OrElse close1 > minus Then
                     close1 = minus
                 End If
             End If
-            Dim multiplicati As Integer = strCalcJoutaiName.IndexOf("×")
-            If multiplicati > -1 Then
-                If close1 = -1 OrElse close1 > multiplicati Then
-                    close1 = multiplicati
+            Dim multiply As Integer = strKeisansiki.IndexOf("×")
+            If multiply > -1 Then
+                If close1 = -1 OrElse close1 > multiply Then
+                    close1 = multiply
                 End If
             End If
-            Dim divide As Integer = strCalcJoutaiName.IndexOf("÷")
+            Dim divide As Integer = strKeisansiki.IndexOf("÷")
             If divide > -1 Then
                 If close1 = -1 OrElse close1 > divide Then
                     close1 = divide
                 End If
             End If
-            Dim bracketopen As Integer = strCalcJoutaiName.IndexOf("（")
+            Dim bracketopen As Integer = strKeisansiki.IndexOf("（")
             If bracketopen > -1 Then
                 If close1 = -1 OrElse close1 > bracketopen Then
                     close1 = bracketopen
                 End If
             End If
-            Dim bracketclose As Integer = strCalcJoutaiName.IndexOf("）")
+            Dim bracketclose As Integer = strKeisansiki.IndexOf("）")
             If bracketclose > -1 Then
                 If close1 = -1 OrElse close1 > bracketclose Then
                     close1 = bracketclose
@@ -257,8 +256,8 @@ Partial Public Class Form1
             End If
 
             If close1 > -1 Then
-                Dim val1 As String = strCalcJoutaiName.Substring(0, close1).Trim
-                Dim val2 As String = strCalcJoutaiName.Substring(close1, 1).Trim
+                Dim val1 As String = strKeisansiki.Substring(0, close1).Trim
+                Dim val2 As String = strKeisansiki.Substring(close1, 1).Trim
 
                 ' The text before the symbol is empty when two symbols are adjacent, as in "×（".
                 If val1 <> "" Then
@@ -268,13 +267,13 @@ Partial Public Class Form1
                     keisanList.Add(val2)
                 End If
 
-                strCalcJoutaiName = strCalcJoutaiName.Substring(close1 + 1).Trim
+                strKeisansiki = strKeisansiki.Substring(close1 + 1).Trim
             Else
-                If strCalcJoutaiName = "" Then
+                If strKeisansiki = "" Then
                     Exit While
                 Else
                     ' This is the last operand, with no symbol after it.
-                    keisanList.Add(strCalcJoutaiName)
+                    keisanList.Add(strKeisansiki)
                     Exit While
                 End If
             End If
@@ -384,8 +383,7 @@ Partial Public Class Form1
         Dim strKumiban As String
         For Each drv As DataRowView In dv
             ' The cell text is used as stored, without parsing.
-            Dim strVal As String = drv(iTani).ToString
-            strKumiban = strVal
+            strKumiban = drv(iTani).ToString
             AddRowBakenKounyuu(raceId, strDate, strPlace, strRaceName, strBunrui, strKumiban)
         Next
     End Sub
