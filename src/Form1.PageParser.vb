@@ -112,29 +112,29 @@ Partial Public Class Form1
 
                     If My.Settings.騎手最新情報 Then
 
-                        Dim Hp As IHTMLElement = doc.getElementById("tl-prof")
+                        Dim prof As IHTMLElement = doc.getElementById("tl-prof")
 
-                        Dim Kishu_Name As String = Hp.innerText
+                        Dim Kishu_Name As String = prof.innerText
                         Kishu_Name = Kishu_Name.Replace("　", "").Replace(" ", "").Trim()
 
-                        Dim S As String = doc.body.innerHTML
+                        Dim html As String = doc.body.innerHTML
 
                         ' 11 is the length of "<td>生涯</td>", so the Substring starts just after
-                        ' that cell. If the marker is missing, Q is -1 and the text starts at
+                        ' that cell. If the marker is missing, pos is -1 and the text starts at
                         ' index 10.
-                        Dim Q As Integer = S.IndexOf("<td>生涯</td>", StringComparison.CurrentCultureIgnoreCase)
-                        S = S.Substring(Q + 11).Trim()
+                        Dim pos As Integer = html.IndexOf("<td>生涯</td>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + 11).Trim()
 
-                        Q = S.IndexOf("</tr>", StringComparison.CurrentCultureIgnoreCase)
-                        S = S.Substring(0, Q).Trim()
+                        pos = html.IndexOf("</tr>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
                         ' Lines are split on carriage returns. Indexes 4 to 6 must hold the total,
                         ' win rate and 連対率 cells. A shorter row throws and ends at W01.
-                        Dim C() As String = S.Split(Chr(13))
+                        Dim cells() As String = html.Split(Chr(13))
 
-                        Dim s_総数 As String = C(4).Trim().Replace("<TD>", "").Replace("</TD>", "")
-                        Dim s_勝率 As String = C(5).Trim().Replace("<TD>", "").Replace("</TD>", "")
-                        Dim s_連対率 As String = C(6).Trim().Replace("<TD>", "").Replace("</TD>", "")
+                        Dim s_総数 As String = cells(4).Trim().Replace("<TD>", "").Replace("</TD>", "")
+                        Dim s_勝率 As String = cells(5).Trim().Replace("<TD>", "").Replace("</TD>", "")
+                        Dim s_連対率 As String = cells(6).Trim().Replace("<TD>", "").Replace("</TD>", "")
 
                         Dim d_総数 As Integer = Integer.Parse(s_総数)
                         Dim d_勝率 As Double = Double.Parse(s_勝率)
@@ -170,11 +170,11 @@ Partial Public Class Form1
                     Dim myTable As DataTable = New DataTable("table1")
                     myTable.Columns.Add("url")
 
-                    Dim a002001 As String = ""
+                    Dim lowerBound As String = ""
                     ' Only ids longer than 8 characters set a lower bound. An empty or short
                     ' pastGetRaceId lets every link through.
                     If pastGetRaceId.Length > 8 Then
-                        a002001 = pastGetRaceId.Substring(0, 8)
+                        lowerBound = pastGetRaceId.Substring(0, 8)
                     End If
 
                     For Each ha As HTMLAnchorElement In hc
@@ -183,12 +183,12 @@ Partial Public Class Form1
 
                         If href1 IsNot Nothing AndAlso href1.StartsWith(searchUrl1) AndAlso href1.StartsWith(url) = False Then
 
-                            Dim a002002 As String = href1
-                            a002002 = a002002.Remove(0, a002002.LastIndexOf("/") + 1).Replace(".do", "").Trim()
+                            Dim linkId As String = href1
+                            linkId = linkId.Remove(0, linkId.LastIndexOf("/") + 1).Replace(".do", "").Trim()
 
                             ' Ids are compared as strings, so this ordering works only while ids
                             ' have the same width. Links that sort below the bound are skipped.
-                            If a002001 <> "" AndAlso a002002 < a002001 Then
+                            If lowerBound <> "" AndAlso linkId < lowerBound Then
                                 Continue For
                             End If
 
@@ -255,9 +255,9 @@ Partial Public Class Form1
 
                     End If
 
-                    Dim a002001 As String = ""
+                    Dim lowerBound As String = ""
                     If pastGetRaceId.Length > 8 Then
-                        a002001 = pastGetRaceId.Substring(0, 8)
+                        lowerBound = pastGetRaceId.Substring(0, 8)
                     End If
 
                     For Each ha As HTMLAnchorElement In hc
@@ -266,10 +266,10 @@ Partial Public Class Form1
 
                         If href1 IsNot Nothing AndAlso href1.StartsWith(searchUrl1) AndAlso href1.StartsWith(url) = False Then
 
-                            Dim a002002 As String = href1
-                            a002002 = a002002.Remove(0, a002002.LastIndexOf("/") + 1).Replace(".do", "").Trim()
+                            Dim linkId As String = href1
+                            linkId = linkId.Remove(0, linkId.LastIndexOf("/") + 1).Replace(".do", "").Trim()
 
-                            If a002001 <> "" AndAlso a002002 < a002001 Then
+                            If lowerBound <> "" AndAlso linkId < lowerBound Then
                                 Continue For
                             End If
 
@@ -363,78 +363,76 @@ Partial Public Class Form1
 
                         ' raceId is the last path segment of the URL without ".do". Example:
                         ' ".../race_info/ABC.do" gives "ABC".
-                        Dim A01() As String = url.Replace(".do", "").Split("/")
-                        Dim raceId As String = A01(A01.Length - 1)
+                        Dim urlParts() As String = url.Replace(".do", "").Split("/")
+                        Dim raceId As String = urlParts(urlParts.Length - 1)
 
                         RemoveLatestRow(raceId)
 
-                        Dim S01 As String = doc.body.innerHTML
+                        Dim html As String = doc.body.innerHTML
 
-                        Dim Q01 As Integer
+                        Dim pos As Integer
 
                         Dim startStr As String = "<SPAN class=tx-small>"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
+                        pos = html.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
-                        Dim l001 As String = S01
+                        Dim 日付 As String = html
 
                         ' Keeps the text up to and including the first "月". Example: "3月15日" gives
                         ' "3月". Without "月", IndexOf returns -1 and the result is "".
-                        Dim l002 As String = l001.Substring(0, l001.IndexOf("月", StringComparison.CurrentCultureIgnoreCase) + 1)
+                        Dim 年月 As String = 日付.Substring(0, 日付.IndexOf("月", StringComparison.CurrentCultureIgnoreCase) + 1)
 
-                        S01 = doc.body.innerHTML
+                        html = doc.body.innerHTML
                         startStr = "<SPAN class=" & Chr(34) & "tx-mid tx-bold tx-gray01" & Chr(34) & ">"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
+                        pos = html.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
                         ' ChrW(12288) is the full-width space (U+3000). Element 1 is the text
                         ' after the first full-width space.
-                        Dim A022() As String = S01.Split(ChrW(12288))
+                        Dim placeParts() As String = html.Split(ChrW(12288))
 
-                        Dim l004 As String = A022(1).Trim()
+                        Dim 開催競馬場 As String = placeParts(1).Trim()
 
-                        S01 = doc.body.innerHTML
+                        html = doc.body.innerHTML
                         startStr = "<SPAN class=race-name>"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
+                        pos = html.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
-                        Dim l005 As String = S01
+                        Dim レース名 As String = html
 
-                        S01 = doc.body.innerHTML
+                        html = doc.body.innerHTML
                         startStr = "<SPAN class=tx-gray01>"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
-
-                        Dim l006 As String = S01
+                        pos = html.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
                         ' Segment 0 holds the text before the first full-width space. Segments 1
                         ' to 5 are the prizes for places 1 to 5. With fewer than six segments the
                         ' indexing throws and the page ends at W01.
-                        Dim A008() As String = S01.Split(ChrW(12288))
+                        Dim prizeParts() As String = html.Split(ChrW(12288))
 
                         ' Each prize drops its first two characters, then the commas and "円".
                         ' Example: "XX1,200,000円" parses as 1200000.
-                        Dim s1着賞金 As String = A008(1).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s2着賞金 As String = A008(2).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s3着賞金 As String = A008(3).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s4着賞金 As String = A008(4).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s5着賞金 As String = A008(5).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s1着賞金 As String = prizeParts(1).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s2着賞金 As String = prizeParts(2).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s3着賞金 As String = prizeParts(3).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s4着賞金 As String = prizeParts(4).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s5着賞金 As String = prizeParts(5).Remove(0, 2).Replace(",", "").Replace("円", "")
 
                         Dim d1着賞金 As Decimal = Decimal.Parse(s1着賞金)
                         Dim d2着賞金 As Decimal = Decimal.Parse(s2着賞金)
@@ -443,178 +441,177 @@ Partial Public Class Form1
                         Dim d5着賞金 As Decimal = Decimal.Parse(s5着賞金)
 
                         ConsoleWriteProcessTime("過去レース概要情報 START " + raceId)
-                        過去レース概要情報.Rows.Add(raceId, l002, l001, l004, l005, d1着賞金, d2着賞金, d3着賞金, d4着賞金, d5着賞金, DateTime.Now.ToString())
+                        過去レース概要情報.Rows.Add(raceId, 年月, 日付, 開催競馬場, レース名, d1着賞金, d2着賞金, d3着賞金, d4着賞金, d5着賞金, DateTime.Now.ToString())
                         ConsoleWriteProcessTime("過去レース概要情報 END")
 
                         If My.Settings.過去レース出走表情報 Then
 
-                            S01 = doc.body.innerHTML
+                            html = doc.body.innerHTML
                             startStr = "summary=簡易出走表>"
 
-                            Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                            S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                            pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                            html = html.Substring(pos + startStr.Length).Trim()
 
-                            Q01 = S01.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
-                            S01 = S01.Substring(0, Q01).Trim()
+                            pos = html.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
+                            html = html.Substring(0, pos).Trim()
 
-                            Dim S02 As String = S01
+                            Dim restHtml As String = html
 
-                            Dim l021 As String = ""
-' A GoTo to this label from inside the cell loop restarts the While. S02 has already moved past
+                            Dim 枠番 As String = ""
+' A GoTo to this label from inside the cell loop restarts the While. restHtml has already moved past
 ' the current row, so that row is dropped and parsing goes on with the next one.
 LBL01:
                             While True
 
-                                Dim S001 As String = S02
-                                Dim Q001 As Integer = S001.IndexOf("<TR ", StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                Dim rowHtml As String = restHtml
+                                Dim rowPos As Integer = rowHtml.IndexOf("<TR ", StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Exit While
                                 End If
 
-                                ' S02 moves one character past the found "<TR", so the next
-                                ' IndexOf finds the following row. S001 skips 4 characters, the
+                                ' restHtml moves one character past the found "<TR", so the next
+                                ' IndexOf finds the following row. rowHtml skips 4 characters, the
                                 ' length of "<TR ".
-                                S02 = S02.Substring(Q001 + 1).Trim()
-                                S001 = S001.Substring(Q001 + 4).Trim()
+                                restHtml = restHtml.Substring(rowPos + 1).Trim()
+                                rowHtml = rowHtml.Substring(rowPos + 4).Trim()
 
                                 ' The row is cut at "</TR>" before the header check, so only this
                                 ' row's text is tested, as in the result table.
-                                Q001 = S001.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
-                                S001 = S001.Substring(0, Q001).Trim()
+                                rowPos = rowHtml.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
+                                rowHtml = rowHtml.Substring(0, rowPos).Trim()
 
-                                If S001.Contains("馬番") Then
+                                If rowHtml.Contains("馬番") Then
                                     Continue While
                                 End If
-                                If S001.Contains("馬名") Then
+                                If rowHtml.Contains("馬名") Then
                                     Continue While
                                 End If
 
                                 ' Cells are split on carriage returns. Element 0 is the text
                                 ' before the first cell. This is why the column indexes below
                                 ' start at 1.
-                                Dim A009() As String = S001.Split(Chr(13))
+                                Dim cells() As String = rowHtml.Split(Chr(13))
 
-                                Dim l008 As String = ""
+                                Dim cell As String = ""
                                 Dim startStr1 As String = ""
 
-                                For i As Integer = 0 To A009.Length - 1
-                                    l008 = A009(i)
+                                For i As Integer = 0 To cells.Length - 1
+                                    cell = cells(i)
                                     startStr1 = "<TD"
-                                    Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                    If Q001 = -1 Then
+                                    rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                    If rowPos = -1 Then
                                         Continue For
                                     End If
-                                    l008 = l008.Substring(Q001 + startStr1.Length).Trim()
+                                    cell = cell.Substring(rowPos + startStr1.Length).Trim()
                                     startStr1 = ">"
-                                    Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                    If Q001 = -1 Then
+                                    rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                    If rowPos = -1 Then
                                         Continue For
                                     End If
-                                    l008 = l008.Substring(Q001 + startStr1.Length).Trim()
-                                    Q001 = l008.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
+                                    cell = cell.Substring(rowPos + startStr1.Length).Trim()
+                                    rowPos = cell.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
                                     Try
-                                        ' A cell without "</TD>" gives Q001 = -1 and the Substring
+                                        ' A cell without "</TD>" gives rowPos = -1 and the Substring
                                         ' throws. The Try turns that into an empty cell instead of
                                         ' ending the page.
-                                        l008 = l008.Substring(0, Q001).Trim(Chr(62))
+                                        cell = cell.Substring(0, rowPos).Trim(Chr(62))
                                     Catch ex As Exception
-                                        l008 = ""
+                                        cell = ""
                                     End Try
-                                    If l008.Contains("馬番") Then
+                                    If cell.Contains("馬番") Then
                                         GoTo LBL01
                                     End If
-                                    If l008.Contains("馬名") Then
+                                    If cell.Contains("馬名") Then
                                         GoTo LBL01
                                     End If
-                                    A009(i) = l008
+                                    cells(i) = cell
                                 Next
 
                                 Dim 馬名 As String
-                                Dim 取消除外 As String
                                 Dim 馬番 As String
-                                Dim 馬名ＵＲＬ As String
+                                Dim 性齢 As String
+                                Dim 騎手名 As String
 
-                                ' A 10-cell row carries an extra leading cell, kept in l021. A
-                                ' 9-cell row lacks that cell and reuses l021 from the last 10-cell
-                                ' row, because l021 is declared outside the loop. Rows of any
+                                ' A 10-cell row carries an extra leading cell, kept in 枠番. A
+                                ' 9-cell row lacks that cell and reuses 枠番 from the last 10-cell
+                                ' row, because 枠番 is declared outside the loop. Rows of any
                                 ' other size are skipped.
-                                If A009.Length = 10 Then
+                                If cells.Length = 10 Then
 
-                                    l021 = A009(1)
-                                    取消除外 = A009(2)
-                                    馬名 = A009(3)
-                                    馬名ＵＲＬ = A009(6)
-                                    馬番 = A009(4)
+                                    枠番 = cells(1)
+                                    馬番 = cells(2)
+                                    馬名 = cells(3)
+                                    騎手名 = cells(6)
+                                    性齢 = cells(4)
 
-                                ElseIf A009.Length = 9 Then
+                                ElseIf cells.Length = 9 Then
 
-                                    取消除外 = A009(1)
-                                    馬名 = A009(2)
-                                    馬名ＵＲＬ = A009(5)
-                                    馬番 = A009(3)
+                                    馬番 = cells(1)
+                                    馬名 = cells(2)
+                                    騎手名 = cells(5)
+                                    性齢 = cells(3)
 
                                 Else
                                     Continue While
                                 End If
 
-                                If 取消除外.Contains("除外") Then
-                                    取消除外 = "除外"
-                                ElseIf 取消除外.Contains("取消") Then
-                                    取消除外 = "取消"
+                                If 馬番.Contains("除外") Then
+                                    馬番 = "除外"
+                                ElseIf 馬番.Contains("取消") Then
+                                    馬番 = "取消"
                                 End If
 
-                                ''枠番
-                                l008 = 馬番
+                                ''性齢
+                                cell = 性齢
                                 startStr1 = "<"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue While
                                 End If
-                                l008 = l008.Substring(0, Q001).Trim()
+                                cell = cell.Substring(0, rowPos).Trim()
 
-                                ' The first character is the frame number and the rest is the
-                                ' horse number. Example: "312" gives 枠番2 "3" and 馬番2 12. A
-                                ' non-numeric rest throws and ends the page at W01.
-                                Dim 枠番2 As String = l008.Substring(0, 1)
-                                l008 = l008.Remove(0, 1)
-                                馬番 = l008
-                                Dim 馬番2 As Integer = Integer.Parse(馬番)
+                                ' The first character is the sex and the rest is the age.
+                                ' Example: "牡4" gives 性別 "牡" and 年齢 4. A non-numeric rest
+                                ' throws and ends the page at W01.
+                                Dim 性別 As String = cell.Substring(0, 1)
+                                cell = cell.Remove(0, 1)
+                                Dim 年齢 As Integer = Integer.Parse(cell)
 
-                                l008 = 馬名
+                                cell = 馬名
                                 startStr1 = ">"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue While
                                 End If
 
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
-                                Q001 = l008.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
-                                l008 = l008.Substring(0, Q001).Trim(Chr(0))
-                                馬名 = l008
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
+                                rowPos = cell.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
+                                cell = cell.Substring(0, rowPos).Trim(Chr(0))
+                                馬名 = cell
 
-                                l008 = 馬名ＵＲＬ
+                                cell = 騎手名
                                 startStr1 = ">"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue While
                                 End If
 
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
-                                Q001 = l008.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
-                                l008 = l008.Substring(0, Q001).Trim(Chr(0))
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
+                                rowPos = cell.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
+                                cell = cell.Substring(0, rowPos).Trim(Chr(0))
                                 ' Removes the △ and ▲ marks, then everything up to and including
                                 ' "]". Example: "[X] Name" becomes "Name".
-                                l008 = l008.Replace("△", "").Replace("▲", "").Trim()
+                                cell = cell.Replace("△", "").Replace("▲", "").Trim()
 
                                 startStr1 = "]"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 > -1 Then
-                                    l008 = l008.Substring(Q001 + startStr1.Length).Trim()
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos > -1 Then
+                                    cell = cell.Substring(rowPos + startStr1.Length).Trim()
                                 End If
-                                馬名ＵＲＬ = l008
+                                騎手名 = cell
 
-                                ConsoleWriteProcessTime("過去レース出走表情報 START " + 取消除外)
-                                過去レース出走表情報.Rows.Add(raceId, 馬名, 馬名ＵＲＬ, l021, 取消除外, DateTime.Now.ToString())
+                                ConsoleWriteProcessTime("過去レース出走表情報 START " + 馬番)
+                                過去レース出走表情報.Rows.Add(raceId, 馬名, 騎手名, 枠番, 馬番, DateTime.Now.ToString())
                                 ConsoleWriteProcessTime("過去レース出走表情報 END")
 
                                 If My.Settings.競走馬出走時情報 Then
@@ -714,8 +711,8 @@ LBL02:
 
                                     End If
 
-                                    ConsoleWriteProcessTime("競走馬出走時情報 START " + 取消除外)
-                                    競走馬出走時情報.Rows.Add(raceId, 馬名, 馬番2, 枠番2, 過去獲得賞金, 過去出走回数, 過去勝率, 過去連対率, DateTime.Now.ToString())
+                                    ConsoleWriteProcessTime("競走馬出走時情報 START " + 馬番)
+                                    競走馬出走時情報.Rows.Add(raceId, 馬名, 年齢, 性別, 過去獲得賞金, 過去出走回数, 過去勝率, 過去連対率, DateTime.Now.ToString())
                                     ConsoleWriteProcessTime("競走馬出走時情報 END")
 
                                 End If
@@ -740,37 +737,35 @@ LBL02:
 
                 Try
 
-                    Dim A01() As String = url.Replace(".do", "").Split("/")
-                    Dim raceId As String = A01(A01.Length - 1)
+                    Dim urlParts() As String = url.Replace(".do", "").Split("/")
+                    Dim raceId As String = urlParts(urlParts.Length - 1)
 
-                    Dim S01 As String = doc.body.innerHTML
+                    Dim html As String = doc.body.innerHTML
 
-                    Dim Q01 As Integer
+                    Dim pos As Integer
 
                     If My.Settings.過去レース結果情報 Then
 
-                        Dim l001 As String = ""
+                        Dim cellText As String = ""
 
                         'レース賞金
                         Dim startStr As String = "<SPAN class=tx-gray01>"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
-
-                        Dim l005 As String = S01
+                        pos = html.IndexOf("</SPAN>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
                         ' Same prize layout as on the race_info page. Segment 0 is not a prize,
                         ' and each prize drops a two-character prefix.
-                        Dim A008() As String = S01.Split(ChrW(12288))
+                        Dim prizeParts() As String = html.Split(ChrW(12288))
 
-                        Dim s1着賞金 As String = A008(1).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s2着賞金 As String = A008(2).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s3着賞金 As String = A008(3).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s4着賞金 As String = A008(4).Remove(0, 2).Replace(",", "").Replace("円", "")
-                        Dim s5着賞金 As String = A008(5).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s1着賞金 As String = prizeParts(1).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s2着賞金 As String = prizeParts(2).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s3着賞金 As String = prizeParts(3).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s4着賞金 As String = prizeParts(4).Remove(0, 2).Replace(",", "").Replace("円", "")
+                        Dim s5着賞金 As String = prizeParts(5).Remove(0, 2).Replace(",", "").Replace("円", "")
 
                         Dim d1着賞金 As Decimal = Decimal.Parse(s1着賞金)
                         Dim d2着賞金 As Decimal = Decimal.Parse(s2着賞金)
@@ -778,79 +773,79 @@ LBL02:
                         Dim d4着賞金 As Decimal = Decimal.Parse(s4着賞金)
                         Dim d5着賞金 As Decimal = Decimal.Parse(s5着賞金)
 
-                        S01 = doc.body.innerHTML
+                        html = doc.body.innerHTML
                         startStr = "summary=レース結果"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
+                        pos = html.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
-                        Dim S02 As String = S01
+                        Dim restHtml As String = html
 
-                        Dim l007 As String = ""
+                        Dim 前着順 As String = ""
 
                         While True
 
-                            Dim S001 As String = S02
-                            Dim Q001 As Integer = S001.IndexOf("<TR ", StringComparison.CurrentCultureIgnoreCase)
-                            If Q001 = -1 Then
+                            Dim rowHtml As String = restHtml
+                            Dim rowPos As Integer = rowHtml.IndexOf("<TR ", StringComparison.CurrentCultureIgnoreCase)
+                            If rowPos = -1 Then
                                 Exit While
                             End If
 
-                            S02 = S02.Substring(Q001 + 1).Trim()
-                            S001 = S001.Substring(Q001 + 4).Trim()
+                            restHtml = restHtml.Substring(rowPos + 1).Trim()
+                            rowHtml = rowHtml.Substring(rowPos + 4).Trim()
 
                             ' Here the header check runs after the row is cut at "</TR>", so only
                             ' this row's text is tested.
-                            Q001 = S001.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
-                            S001 = S001.Substring(0, Q001).Trim()
+                            rowPos = rowHtml.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
+                            rowHtml = rowHtml.Substring(0, rowPos).Trim()
 
-                            If S001.Contains("馬番") Then
+                            If rowHtml.Contains("馬番") Then
                                 Continue While
                             End If
-                            If S001.Contains("馬名") Then
+                            If rowHtml.Contains("馬名") Then
                                 Continue While
                             End If
 
-                            Dim A009() As String = S001.Split(Chr(13))
+                            Dim cells() As String = rowHtml.Split(Chr(13))
 
-                            For i As Integer = 0 To A009.Length - 1
-                                Dim l008 As String = A009(i)
+                            For i As Integer = 0 To cells.Length - 1
+                                Dim cell As String = cells(i)
                                 Dim startStr1 As String = "<TD"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue For
                                 End If
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
                                 startStr1 = ">"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue For
                                 End If
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
-                                Q001 = l008.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
+                                rowPos = cell.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
                                 ' Unlike the race card, a cell without "</TD>" throws here and
                                 ' ends the page at W01. Result rows already added remain.
-                                l008 = l008.Substring(0, Q001).Trim(Chr(62))
-                                A009(i) = l008
+                                cell = cell.Substring(0, rowPos).Trim(Chr(62))
+                                cells(i) = cell
                             Next
 
                             Dim 獲得賞金 As Decimal = 0
 
                             ' Only rows that split into exactly 16 parts are taken as result rows.
                             ' Other rows are skipped.
-                            If A009.Length = 16 Then
+                            If cells.Length = 16 Then
 
-                                Dim 着順 As String = A009(1)
+                                Dim 着順 As String = cells(1)
                                 ' A "同着" placing takes the placing of the row before it, kept in
-                                ' l007 across rows. That way both horses get the same 着順 and the
+                                ' 前着順 across rows. That way both horses get the same 着順 and the
                                 ' same prize.
                                 If 着順 = "同着" Then
-                                    着順 = l007
+                                    着順 = 前着順
                                 Else
-                                    l007 = 着順
+                                    前着順 = 着順
                                 End If
 
                                 Dim 連対 As String
@@ -878,49 +873,49 @@ LBL02:
                                         獲得賞金 = 0
                                 End Select
 
-                                Dim 馬番 As String = A009(2)
-                                Dim 取消除外 As String = A009(3)
-                                Dim 馬名ＵＲＬ As String = A009(4)
-                                Dim 枠番 As String = A009(9)
+                                Dim 枠番 As String = cells(2)
+                                Dim 馬番 As String = cells(3)
+                                Dim 馬名 As String = cells(4)
+                                Dim 騎手名 As String = cells(9)
 
-                                If 取消除外.Contains("除外") Then
-                                    取消除外 = "除外"
-                                ElseIf 取消除外.Contains("取消") Then
-                                    取消除外 = "取消"
+                                If 馬番.Contains("除外") Then
+                                    馬番 = "除外"
+                                ElseIf 馬番.Contains("取消") Then
+                                    馬番 = "取消"
                                 End If
 
-                                l001 = 馬名ＵＲＬ
+                                cellText = 馬名
                                 Dim startStr1 As String = ">"
-                                Q001 = l001.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                ' The row is stored only when both the 馬名ＵＲＬ cell and the 枠番 cell
+                                rowPos = cellText.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                ' The row is stored only when both the 馬名 cell and the 騎手名 cell
                                 ' contain markup with ">". Otherwise the horse is silently left
                                 ' out.
-                                If Q001 <> -1 Then
+                                If rowPos <> -1 Then
 
-                                    l001 = l001.Substring(Q001 + startStr1.Length).Trim()
-                                    Q001 = l001.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
-                                    l001 = l001.Substring(0, Q001).Trim(Chr(0))
-                                    馬名ＵＲＬ = l001
+                                    cellText = cellText.Substring(rowPos + startStr1.Length).Trim()
+                                    rowPos = cellText.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
+                                    cellText = cellText.Substring(0, rowPos).Trim(Chr(0))
+                                    馬名 = cellText
 
-                                    l001 = 枠番
+                                    cellText = 騎手名
                                     startStr1 = ">"
-                                    Q001 = l001.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                    If Q001 <> -1 Then
+                                    rowPos = cellText.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                    If rowPos <> -1 Then
 
-                                        l001 = l001.Substring(Q001 + startStr1.Length).Trim()
-                                        Q001 = l001.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
-                                        l001 = l001.Substring(0, Q001).Trim(Chr(0))
-                                        l001 = l001.Replace("△", "").Replace("▲", "").Trim()
+                                        cellText = cellText.Substring(rowPos + startStr1.Length).Trim()
+                                        rowPos = cellText.IndexOf("<", StringComparison.CurrentCultureIgnoreCase)
+                                        cellText = cellText.Substring(0, rowPos).Trim(Chr(0))
+                                        cellText = cellText.Replace("△", "").Replace("▲", "").Trim()
 
                                         startStr1 = "]"
-                                        Q001 = l001.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                        If Q001 > -1 Then
-                                            l001 = l001.Substring(Q001 + startStr1.Length).Trim()
+                                        rowPos = cellText.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                        If rowPos > -1 Then
+                                            cellText = cellText.Substring(rowPos + startStr1.Length).Trim()
                                         End If
-                                        枠番 = l001
+                                        騎手名 = cellText
 
-                                        ConsoleWriteProcessTime("過去レース結果情報 START " + 取消除外)
-                                        過去レース結果情報.Rows.Add(raceId, 馬名ＵＲＬ, 着順, 連対, 獲得賞金, 枠番, 馬番, 取消除外, DateTime.Now.ToString())
+                                        ConsoleWriteProcessTime("過去レース結果情報 START " + 馬番)
+                                        過去レース結果情報.Rows.Add(raceId, 馬名, 着順, 連対, 獲得賞金, 騎手名, 枠番, 馬番, DateTime.Now.ToString())
                                         ConsoleWriteProcessTime("過去レース結果情報 END")
 
                                     End If
@@ -936,97 +931,97 @@ LBL02:
                     If My.Settings.過去レース払戻金情報 Then
 
                         '馬単（、馬連を除く）
-                        S01 = doc.body.innerHTML
+                        html = doc.body.innerHTML
                         ' The search starts after the header row of this table and stops at its
                         ' first "</TABLE>". If the marker is missing, IndexOf returns -1 and the
                         ' scan starts near the top of the body.
                         Dim startStr As String = "<TH scope=col colSpan=3>馬単</TH></TR>"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
+                        pos = html.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
-                        Dim S02 As String = S01
+                        Dim restHtml As String = html
 
                         While True
 
-                            Dim S001 As String = S02
+                            Dim rowHtml As String = restHtml
                             ' Payout rows are found by "<TR jQuery". 10 is the length of that
                             ' marker.
-                            Dim Q001 As Integer = S001.IndexOf("<TR jQuery", StringComparison.CurrentCultureIgnoreCase)
-                            If Q001 = -1 Then
+                            Dim rowPos As Integer = rowHtml.IndexOf("<TR jQuery", StringComparison.CurrentCultureIgnoreCase)
+                            If rowPos = -1 Then
                                 Exit While
                             End If
 
-                            S02 = S02.Substring(Q001 + 1).Trim()
-                            S001 = S001.Substring(Q001 + 10).Trim()
+                            restHtml = restHtml.Substring(rowPos + 1).Trim()
+                            rowHtml = rowHtml.Substring(rowPos + 10).Trim()
 
-                            Q001 = S001.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
-                            S001 = S001.Substring(0, Q001).Trim()
+                            rowPos = rowHtml.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
+                            rowHtml = rowHtml.Substring(0, rowPos).Trim()
 
-                            Dim A009() As String = S001.Split(Chr(13))
+                            Dim cells() As String = rowHtml.Split(Chr(13))
 
-                            For i As Integer = 0 To A009.Length - 1
-                                Dim l008 As String = A009(i)
+                            For i As Integer = 0 To cells.Length - 1
+                                Dim cell As String = cells(i)
                                 Dim startStr1 As String = "<TD"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue For
                                 End If
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
                                 startStr1 = ">"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue For
                                 End If
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
-                                Q001 = l008.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
-                                l008 = l008.Substring(0, Q001).Trim(Chr(62))
-                                A009(i) = l008
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
+                                rowPos = cell.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
+                                cell = cell.Substring(0, rowPos).Trim(Chr(62))
+                                cells(i) = cell
                             Next
 
-                            Dim l0015 As String = ""
-                            Dim l006 As String
-                            Dim l007 As String
-                            Dim d1_3 As Decimal
+                            Dim 分類 As String = ""
+                            Dim 組番 As String
+                            Dim 人気 As String
+                            Dim 金額 As Decimal
 
                             ' A 19-part row holds six bet types, three cells each: combination,
                             ' payout, and a third cell stored as is. Rows of other sizes are
                             ' skipped.
-                            If A009.Length = 19 Then
+                            If cells.Length = 19 Then
 
                                 For i As Integer = 1 To 18 Step 3
                                     Select Case i
                                         Case 1
-                                            l0015 = "単勝"
+                                            分類 = "単勝"
                                         Case 4
-                                            l0015 = "複勝"
+                                            分類 = "複勝"
                                         Case 7
-                                            l0015 = "枠複"
+                                            分類 = "枠複"
                                         Case 10
-                                            l0015 = "普通馬複"
+                                            分類 = "普通馬複"
                                         Case 13
-                                            l0015 = "枠単"
+                                            分類 = "枠単"
                                         Case 16
-                                            l0015 = "馬単"
+                                            分類 = "馬単"
                                     End Select
 
-                                    l006 = A009(i)
+                                    組番 = cells(i)
                                     ' "-" marks a bet type with no payout for this race, so no row
                                     ' is written.
-                                    If l006 <> "-" Then
+                                    If 組番 <> "-" Then
 
                                         ' The string converts implicitly to Decimal after removing
                                         ' commas and "円". A non-numeric payout throws, and the
                                         ' remaining bet types on the page are lost. Rows already
                                         ' added stay.
-                                        d1_3 = A009(i + 1).Replace(",", "").Replace("円", "")
-                                        l007 = A009(i + 2)
+                                        金額 = cells(i + 1).Replace(",", "").Replace("円", "")
+                                        人気 = cells(i + 2)
 
-                                        ConsoleWriteProcessTime("過去レース払戻金情報 START " + l0015)
-                                        過去レース払戻金情報.Rows.Add(raceId, l0015, l006, d1_3, l007, DateTime.Now.ToString())
+                                        ConsoleWriteProcessTime("過去レース払戻金情報 START " + 分類)
+                                        過去レース払戻金情報.Rows.Add(raceId, 分類, 組番, 金額, 人気, DateTime.Now.ToString())
                                         ConsoleWriteProcessTime("過去レース払戻金情報 END")
 
                                     End If
@@ -1037,79 +1032,79 @@ LBL02:
                         End While
 
                         '三連単、ワイド
-                        S01 = doc.body.innerHTML
+                        html = doc.body.innerHTML
                         startStr = "<TH scope=col width=200 colSpan=3>備考</TH>"
 
-                        Q01 = S01.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(Q01 + startStr.Length).Trim()
+                        pos = html.IndexOf(startStr, StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(pos + startStr.Length).Trim()
 
-                        Q01 = S01.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
-                        S01 = S01.Substring(0, Q01).Trim()
+                        pos = html.IndexOf("</TABLE>", StringComparison.CurrentCultureIgnoreCase)
+                        html = html.Substring(0, pos).Trim()
 
-                        S02 = S01
+                        restHtml = html
 
                         While True
 
-                            Dim S001 As String = S02
-                            Dim Q001 As Integer = S001.IndexOf("<TR jQuery", StringComparison.CurrentCultureIgnoreCase)
-                            If Q001 = -1 Then
+                            Dim rowHtml As String = restHtml
+                            Dim rowPos As Integer = rowHtml.IndexOf("<TR jQuery", StringComparison.CurrentCultureIgnoreCase)
+                            If rowPos = -1 Then
                                 Exit While
                             End If
 
-                            S02 = S02.Substring(Q001 + 1).Trim()
-                            S001 = S001.Substring(Q001 + 10).Trim()
+                            restHtml = restHtml.Substring(rowPos + 1).Trim()
+                            rowHtml = rowHtml.Substring(rowPos + 10).Trim()
 
-                            Q001 = S001.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
-                            S001 = S001.Substring(0, Q001).Trim()
+                            rowPos = rowHtml.IndexOf("</TR>", StringComparison.CurrentCultureIgnoreCase)
+                            rowHtml = rowHtml.Substring(0, rowPos).Trim()
 
-                            Dim A009() As String = S001.Split(Chr(13))
+                            Dim cells() As String = rowHtml.Split(Chr(13))
 
-                            For i As Integer = 0 To A009.Length - 1
-                                Dim l008 As String = A009(i)
+                            For i As Integer = 0 To cells.Length - 1
+                                Dim cell As String = cells(i)
                                 Dim startStr1 As String = "<TD"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue For
                                 End If
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
                                 startStr1 = ">"
-                                Q001 = l008.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
-                                If Q001 = -1 Then
+                                rowPos = cell.IndexOf(startStr1, StringComparison.CurrentCultureIgnoreCase)
+                                If rowPos = -1 Then
                                     Continue For
                                 End If
-                                l008 = l008.Substring(Q001 + startStr1.Length).Trim()
-                                Q001 = l008.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
-                                l008 = l008.Substring(0, Q001).Trim(Chr(62))
-                                A009(i) = l008
+                                cell = cell.Substring(rowPos + startStr1.Length).Trim()
+                                rowPos = cell.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
+                                cell = cell.Substring(0, rowPos).Trim(Chr(62))
+                                cells(i) = cell
                             Next
 
-                            Dim l0015 As String = ""
-                            Dim l006 As String
-                            Dim l007 As String
-                            Dim d1_3 As Decimal
+                            Dim 分類 As String = ""
+                            Dim 組番 As String
+                            Dim 人気 As String
+                            Dim 金額 As Decimal
 
                             ' The second table uses the same three-cell groups for three bet
                             ' types. So a full row splits into 10 parts.
-                            If A009.Length = 10 Then
+                            If cells.Length = 10 Then
 
                                 For i As Integer = 1 To 9 Step 3
                                     Select Case i
                                         Case 1
-                                            l0015 = "ワイド"
+                                            分類 = "ワイド"
                                         Case 4
-                                            l0015 = "三連複"
+                                            分類 = "三連複"
                                         Case 7
-                                            l0015 = "三連単"
+                                            分類 = "三連単"
                                     End Select
 
-                                    l006 = A009(i)
-                                    If l006 <> "-" Then
+                                    組番 = cells(i)
+                                    If 組番 <> "-" Then
 
-                                        d1_3 = A009(i + 1).Replace(",", "").Replace("円", "")
-                                        l007 = A009(i + 2)
+                                        金額 = cells(i + 1).Replace(",", "").Replace("円", "")
+                                        人気 = cells(i + 2)
 
-                                        ConsoleWriteProcessTime("過去レース払戻金情報 START " + l0015)
-                                        過去レース払戻金情報.Rows.Add(raceId, l0015, l006, d1_3, l007, DateTime.Now.ToString())
+                                        ConsoleWriteProcessTime("過去レース払戻金情報 START " + 分類)
+                                        過去レース払戻金情報.Rows.Add(raceId, 分類, 組番, 金額, 人気, DateTime.Now.ToString())
                                         ConsoleWriteProcessTime("過去レース払戻金情報 END")
 
                                     End If
