@@ -35,7 +35,7 @@ Partial Public Class Form1
 
                 ' Only the first comma-separated field of an entry is used as the URL. The rest of
                 ' the entry is ignored here.
-                readerUrl = userList3(CInt(currentIndex3)).Split(","c)(0)
+                readerUrl = userList3(currentIndex3).Split(","c)(0)
                 If readerUrl <> "" Then
                     '読み込み開始
                     DoUrl(readerUrl)
@@ -70,7 +70,7 @@ Partial Public Class Form1
 
                 isStart = True
 
-                readerUrl = userList2(CInt(currentIndex2)).Split(","c)(0)
+                readerUrl = userList2(currentIndex2).Split(","c)(0)
                 If readerUrl <> "" Then
                     '読み込み開始
                     DoUrl(readerUrl)
@@ -102,7 +102,7 @@ Partial Public Class Form1
 
                 isStart = True
 
-                readerUrl = userList(CInt(currentIndex)).Split(","c)(0)
+                readerUrl = userList(currentIndex).Split(","c)(0)
                 If readerUrl <> "" Then
                     '読み込み開始
                     DoUrl(readerUrl)
