@@ -122,7 +122,7 @@ Partial Public Class Form1
                                 If dv.Count > 0 Then
                                     '払戻有り
                                     Dim decHaraimodoshiKingaku As Decimal = Decimal.Parse(dv(0).Item(3))
-                                    Dim strHyoujijun As String = dv(0).Item(4).ToString
+                                    Dim strNinki As String = dv(0).Item(4).ToString
 
                                     '所持金の出し入れ
                                     decRuikei += decHaraimodoshiKingaku
@@ -167,7 +167,7 @@ Partial Public Class Form1
                                     '-----------------------------------------------------------------------
                                     Me.レース予想回収情報_馬券毎.Rows.Add(New Object() {raceId, strDate, strPlace, strRaceName _
                                                                                          , strBunrui, strKumiban _
-                                                                                         , decHaraimodoshiKingaku, strHyoujijun})
+                                                                                         , decHaraimodoshiKingaku, strNinki})
                                     ConsoleWriteProcessTime("レース予想回収情報_馬券毎 END")
                                 End If
 
