@@ -5,8 +5,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Handles one loaded page and then moves the crawl on. It picks a parser by URL prefix, fills
-    ''' the link lists or the data tables, and calls DoNext2. Any failure goes to W01, which steps
-    ''' one index back before DoNext2 runs. A page that is not from the site goes to ErrLbl01, which
+    ''' the link lists or the data tables, and calls DoNext2. Any failure goes to StepBack, which steps
+    ''' one index back before DoNext2 runs. A page that is not from the site goes to NextPage, which
     ''' keeps the indexes as they are.
     ''' </summary>
     Private Sub DoNext3()
@@ -36,18 +36,18 @@ Partial Public Class Form1
 
             title = doc.title
 
-            ' The browser's own error page jumps to W01, so the index steps back rather than
+            ' The browser's own error page jumps to StepBack, so the index steps back rather than
             ' forward.
             If title.Contains(metaTitle) Then
 
-                GoTo W01
+                GoTo StepBack
 
             End If
 
-            ' A title without the site name goes to ErrLbl01, so the index is not rolled back.
+            ' A title without the site name goes to NextPage, so the index is not rolled back.
             If title.Contains("南関東4競馬場") = False Then
 
-                GoTo ErrLbl01
+                GoTo NextPage
 
             End If
 
@@ -60,7 +60,7 @@ Partial Public Class Form1
 
             If text_.Contains("指定された URL は存在しません") Then
 
-                GoTo ErrLbl01
+                GoTo NextPage
 
             End If
 
@@ -99,7 +99,7 @@ Partial Public Class Form1
 
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 Finally
 
@@ -129,7 +129,7 @@ Partial Public Class Form1
                         html = html.Substring(0, pos).Trim()
 
                         ' Lines are split on carriage returns. Indexes 4 to 6 must hold the total,
-                        ' win rate and 連対率 cells. A shorter row throws and ends at W01.
+                        ' win rate and 連対率 cells. A shorter row throws and ends at StepBack.
                         Dim cells() As String = html.Split(Chr(13))
 
                         Dim s_総数 As String = cells(4).Trim().Replace("<TD>", "").Replace("</TD>", "")
@@ -148,7 +148,7 @@ Partial Public Class Form1
 
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 Finally
 
@@ -217,7 +217,7 @@ Partial Public Class Form1
 
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 Finally
 
@@ -296,7 +296,7 @@ Partial Public Class Form1
 
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 Finally
 
@@ -348,7 +348,7 @@ Partial Public Class Form1
 
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 Finally
 
@@ -423,7 +423,7 @@ Partial Public Class Form1
 
                         ' Segment 0 holds the text before the first full-width space. Segments 1
                         ' to 5 are the prizes for places 1 to 5. With fewer than six segments the
-                        ' indexing throws and the page ends at W01.
+                        ' indexing throws and the page ends at StepBack.
                         Dim prizeParts() As String = html.Split(ChrW(12288))
 
                         ' Each prize drops its first two characters, then the commas and "円".
@@ -460,7 +460,7 @@ Partial Public Class Form1
                             Dim 枠番 As String = ""
 ' A GoTo to this label from inside the cell loop restarts the While. restHtml has already moved past
 ' the current row, so that row is dropped and parsing goes on with the next one.
-LBL01:
+NextRow:
                             While True
 
                                 Dim rowHtml As String = restHtml
@@ -519,10 +519,10 @@ LBL01:
                                         cell = ""
                                     End Try
                                     If cell.Contains("馬番") Then
-                                        GoTo LBL01
+                                        GoTo NextRow
                                     End If
                                     If cell.Contains("馬名") Then
-                                        GoTo LBL01
+                                        GoTo NextRow
                                     End If
                                     cells(i) = cell
                                 Next
@@ -572,7 +572,7 @@ LBL01:
 
                                 ' The first character is the sex and the rest is the age.
                                 ' Example: "牡4" gives 性別 "牡" and 年齢 4. A non-numeric rest
-                                ' throws and ends the page at W01.
+                                ' throws and ends the page at StepBack.
                                 Dim 性別 As String = cell.Substring(0, 1)
                                 cell = cell.Remove(0, 1)
                                 Dim 年齢 As Integer = Integer.Parse(cell)
@@ -727,7 +727,7 @@ LBL02:
                     ' Rows already added for this race, such as the 概要 row or earlier runners,
                     ' stay in the tables when a later step fails here.
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 Finally
 
@@ -827,7 +827,7 @@ LBL02:
                                 cell = cell.Substring(rowPos + startStr1.Length).Trim()
                                 rowPos = cell.IndexOf("</TD>", StringComparison.CurrentCultureIgnoreCase)
                                 ' Unlike the race card, a cell without "</TD>" throws here and
-                                ' ends the page at W01. Result rows already added remain.
+                                ' ends the page at StepBack. Result rows already added remain.
                                 cell = cell.Substring(0, rowPos).Trim(Chr(62))
                                 cells(i) = cell
                             Next
@@ -1119,24 +1119,24 @@ LBL02:
 
                 Catch ex As Exception
                     DebugUtil.CatchException(ex)
-                    GoTo W01
+                    GoTo StepBack
 
                 End Try
 
             End If
 
             ' Runs only after a branch finishes without error. Exit Sub then keeps the success
-            ' path from falling into W01 and rolling back an index.
+            ' path from falling into StepBack and rolling back an index.
             DoNext2()
 
             Exit Sub
 
         Catch ex As Exception
             DebugUtil.CatchException(ex)
-            GoTo W01
+            GoTo StepBack
 
         Finally
-            ' This runs on every way out of the Try: Exit Sub, each GoTo W01 or ErrLbl01, and the
+            ' This runs on every way out of the Try: Exit Sub, each GoTo StepBack or NextPage, and the
             ' early exit when Button1 is enabled. So Timer1 is always re-enabled, even on the
             ' paths that then call DoNext2 again below.
             Timer1.Enabled = True
@@ -1145,7 +1145,7 @@ LBL02:
 
 ' Steps back the innermost list index still in use, checked in the order currentIndex3, then
 ' currentIndex2, then currentIndex. A value of -1 means that level is not in use.
-W01:
+StepBack:
         If currentIndex3 = -1 Then
             If currentIndex2 = -1 Then
                 currentIndex -= 1
@@ -1171,7 +1171,7 @@ W01:
 
 ' A page that is not from the site, or reports a missing URL, jumps here. It skips the step back
 ' and goes straight to DoNext2.
-ErrLbl01:
+NextPage:
         Application.DoEvents()
 
         DoNext2()
